@@ -122,6 +122,7 @@ Public Class frmVerify
         Thread.Sleep(1000) 'then wait a while for it to die
         ' An aborted thread cannot be restarted, so a fresh one is made for the next verify.
         t = New Thread(New ThreadStart(AddressOf VerifyFilesAfterBurn)) 'then reinitialize the thread variable so you can test it again
+        isVerifying = False
         MsgBox("verify cancelled") 'tell the user that the verify process has been aborted
 
     End Sub
