@@ -169,12 +169,12 @@ Partial Class FrmMain
         If ListView1.SelectedItems.Count = 0 Then
             MsgBox("Select an entry of the list first")
         Else
-            Process.Start("explorer.exe", "/select," & ListView1.SelectedItems(0).Text.Replace("FOLDER:", ""))
+            Process.Start("explorer.exe", "/select,""" & ListView1.SelectedItems(0).Text.Replace("FOLDER:", "") & """")
         End If
     End Sub
 
     Private Sub ShowProgramFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowProgramFolderToolStripMenuItem.Click
-        Process.Start("explorer.exe", Application.StartupPath)
+        Process.Start("explorer.exe", """" & Application.StartupPath & """")
     End Sub
 
     ''' <summary>
@@ -188,7 +188,7 @@ Partial Class FrmMain
         If FolderBrowserDialog2.SelectedPath = "" Then
             MsgBox("Choose the audio directory in Edit > Settings first")
         Else
-            Process.Start("explorer.exe", FolderBrowserDialog2.SelectedPath)
+            Process.Start("explorer.exe", """" & FolderBrowserDialog2.SelectedPath & """")
         End If
     End Sub
 

@@ -7,24 +7,30 @@ Imports System.Threading
 Module Windows
     ''' <summary>
     ''' Runs the action; each window that opens meanwhile, or within 20 seconds after, is handed
-    ''' to the next answer.
+    ''' to the next answer. A window beyond the answers is closed, and fails the test.
     ''' </summary>
     Sub Answering(ByVal action As Action, ByVal ParamArray answers As Action(Of Form)())
         Dim waiting As New Queue(Of Action(Of Form))(answers)
         Dim known As New List(Of Form)(Application.OpenForms.Cast(Of Form)().Where(Function(window) window.Visible))
+        Dim unexpected As String = Nothing
         Using watch As New System.Windows.Forms.Timer()
             watch.Interval = 100
             AddHandler watch.Tick, Sub()
                                        For Each window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If waiting.Count > 0 AndAlso window.Visible AndAlso Not known.Contains(window) Then
+                                           If window.Visible AndAlso Not known.Contains(window) Then
                                                known.Add(window)
-                                               waiting.Dequeue()(window)
+                                               If waiting.Count > 0 Then
+                                                   waiting.Dequeue()(window)
+                                               Else
+                                                   unexpected = Reply(window, "OK")
+                                               End If
                                            End If
                                        Next
                                    End Sub
             watch.Start()
             action()
             WaitFor(Function() waiting.Count = 0)
+            Assert.Null(unexpected)
         End Using
     End Sub
 

@@ -1,0 +1,130 @@
+Imports vbAccelerator.Components.ImapiWrapper
+''' <summary>
+''' Burning, verifying, erasing and reading the disc, which the stand-in keeps in a folder of each
+''' test's own.
+''' </summary>
+Public Class BurnTests
+    Implements IDisposable
+
+    Private ReadOnly tree As String = MakeTree()
+    Private ReadOnly disc As String = tree & ".disc"
+    Private ReadOnly main As FrmMain
+
+    Sub New()
+        Environment.SetEnvironmentVariable("IMAPI_DISC_FOLDER", disc)
+        main = New FrmMain()
+        main.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            window.Dispose()
+        Next
+        Directory.Delete(tree, True)
+        Directory.Delete(disc, True)
+    End Sub
+
+    ' Where the burn puts a file of the tree: its path less the first three characters.
+    Private Function OnDisc(ByVal name As String) As String
+        Return Path.Combine(disc, tree.Substring(3), name)
+    End Function
+
+    Private Sub AddTree()
+        main.ListView1.Items.Add(tree & "\a.wav")
+        main.ListView1.Items.Add(tree & "\b.txt")
+        main.ListView1.Items.Add("FOLDER:" & tree & "\music")
+    End Sub
+
+    <Fact>
+    Sub CreateCdBurnsTheListThenVerifiesIt()
+        Dim said As String = Nothing
+        Answering(Sub() main.cmdBurn.PerformClick(), Sub(box) said = Reply(box, "OK"))
+        Assert.Equal("Add files to the list first", said)
+
+        AddTree()
+        main.cmdBurn.PerformClick()
+        WaitFor(Function() Application.OpenForms.OfType(Of frmVerify)().Any())
+        Dim verify As frmVerify = Application.OpenForms.OfType(Of frmVerify)().Single()
+        Assert.Equal(4, main.pgbCD.Value)
+        Assert.Equal("CBF43926", verify.ListView1.Items(0).Text)
+        Assert.Equal(tree & "\a.wav", verify.ListView1.Items(0).SubItems(1).Text)
+        Assert.Equal(4, verify.ListView1.Items.Count)
+        Assert.Equal("dd", File.ReadAllText(OnDisc("music/sub/d.wav")))
+
+        verify.btnVerify.PerformClick()
+        WaitFor(Function() verify.lblPasses.Text = "4")
+        Assert.Equal("0", verify.lblFails.Text)
+
+        File.WriteAllText(OnDisc("b.txt"), "changed")
+        verify.TextBox1.Text = ""
+        verify.btnVerify.PerformClick()
+        WaitFor(Function() verify.lblFails.Text = "1")
+        Assert.Contains("FAIL!!!", verify.TextBox1.Lines.Single(Function(line) line.Contains("b.txt")))
+    End Sub
+
+    <Fact>
+    Sub CreateCdDirectlyBurnsWithoutVerifyingOrSaysWhyNot()
+        main.ListView1.Items.Add(tree & "\missing.wav")
+        Dim said As String = Nothing
+        Answering(Sub() main.CreateCDDirectlyToolStripMenuItem.PerformClick(), Sub(box) said = Reply(box, "OK"))
+        Assert.Contains("missing.wav", said)
+
+        main.ListView1.Items.Clear()
+        AddTree()
+        main.CreateCDDirectlyToolStripMenuItem.PerformClick()
+        WaitFor(Function() main.pgbCD.Value = 4)
+        Assert.Equal(4, Directory.GetFiles(disc, "*", SearchOption.AllDirectories).Length)
+        Assert.Empty(Application.OpenForms.OfType(Of frmVerify)())
+    End Sub
+
+    <Fact>
+    Sub EraseEmptiesTheDiscUnlessCancelled()
+        Directory.CreateDirectory(Path.Combine(disc, "music"))
+        File.WriteAllText(Path.Combine(disc, "music", "a.wav"), "a")
+        Answering(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Cancel"))
+        Assert.True(File.Exists(Path.Combine(disc, "music", "a.wav")))
+
+        Dim said As String = Nothing
+        Answering(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Yes"), Sub(box) said = Reply(box, "OK"))
+        Assert.Equal("The disc is erased", said)
+        Assert.Empty(Directory.GetFileSystemEntries(disc))
+    End Sub
+
+    <Fact>
+    Sub ReadCdCopiesTheDiscIntoTheChosenFolder()
+        Directory.CreateDirectory(Path.Combine(disc, "music"))
+        File.WriteAllText(Path.Combine(disc, "music", "a.wav"), "a")
+        File.WriteAllText(Path.Combine(disc, "b.txt"), "b")
+        Dim images As String = Path.Combine(tree, "images")
+        Dim said As String = Nothing
+        Answering(Sub() main.cmdReadCD.PerformClick(), Sub(browser) ChooseFolder(browser, images), Sub(box) said = Reply(box, "OK"))
+        Assert.Equal("2 files copied to " & images, said)
+        Assert.Equal("a", File.ReadAllText(Path.Combine(images, "music", "a.wav")))
+        Assert.Equal("b", File.ReadAllText(Path.Combine(images, "b.txt")))
+    End Sub
+
+    <Fact>
+    Sub CancelStopsARunningVerifyAndOnlyThenCloseCloses()
+        Dim big As String = Path.Combine(tree, "big.bin")
+        For Each copy As String In {big, OnDisc("big.bin")}
+            Directory.CreateDirectory(Path.GetDirectoryName(copy))
+            Using stream As New FileStream(copy, FileMode.Create)
+                stream.SetLength(4000000000L)
+            End Using
+        Next
+        Dim verify As New frmVerify()
+        verify.originalFileTable = New String(,) {{"00000000"}, {big}}
+        verify.discMaster = New DiscMaster()
+        verify.Show()
+        verify.btnVerify.PerformClick()
+
+        Dim said As String = Nothing
+        Answering(Sub() verify.btnClose.PerformClick(), Sub(box) said = Reply(box, "OK"))
+        Assert.Equal("Cancel verify first", said)
+        Answering(Sub() verify.btnCancel.PerformClick(), Sub(box) said = Reply(box, "OK"))
+        Assert.Equal("verify cancelled", said)
+        Assert.Equal("", verify.lblPasses.Text & verify.lblFails.Text)
+        Answering(Sub() verify.btnClose.PerformClick())
+        Assert.True(verify.IsDisposed)
+    End Sub
+End Class
