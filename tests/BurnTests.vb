@@ -37,9 +37,7 @@ Public Class BurnTests
 
     <Fact>
     Sub CreateCdBurnsTheListThenVerifiesIt()
-        Dim said As String = Nothing
-        Answering(Sub() main.cmdBurn.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Add files to the list first", said)
+        Assert.Equal("Add files to the list first", Said(Sub() main.cmdBurn.PerformClick()))
 
         AddTree()
         main.cmdBurn.PerformClick()
@@ -65,9 +63,7 @@ Public Class BurnTests
     <Fact>
     Sub CreateCdDirectlyBurnsWithoutVerifyingOrSaysWhyNot()
         main.ListView1.Items.Add(tree & "\missing.wav")
-        Dim said As String = Nothing
-        Answering(Sub() main.CreateCDDirectlyToolStripMenuItem.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Contains("missing.wav", said)
+        Assert.Contains("missing.wav", Said(Sub() main.CreateCDDirectlyToolStripMenuItem.PerformClick()))
 
         main.ListView1.Items.Clear()
         AddTree()
@@ -84,9 +80,7 @@ Public Class BurnTests
         Answering(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Cancel"))
         Assert.True(File.Exists(Path.Combine(disc, "music", "a.wav")))
 
-        Dim said As String = Nothing
-        Answering(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Yes"), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("The disc is erased", said)
+        Assert.Equal("The disc is erased", Said(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Yes")))
         Assert.Empty(Directory.GetFileSystemEntries(disc))
     End Sub
 
@@ -96,9 +90,7 @@ Public Class BurnTests
         File.WriteAllText(Path.Combine(disc, "music", "a.wav"), "a")
         File.WriteAllText(Path.Combine(disc, "b.txt"), "b")
         Dim images As String = Path.Combine(tree, "images")
-        Dim said As String = Nothing
-        Answering(Sub() main.cmdReadCD.PerformClick(), Sub(browser) ChooseFolder(browser, images), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("2 files copied to " & images, said)
+        Assert.Equal("2 files copied to " & images, Said(Sub() main.cmdReadCD.PerformClick(), Sub(browser) ChooseFolder(browser, images)))
         Assert.Equal("a", File.ReadAllText(Path.Combine(images, "music", "a.wav")))
         Assert.Equal("b", File.ReadAllText(Path.Combine(images, "b.txt")))
     End Sub
@@ -118,11 +110,8 @@ Public Class BurnTests
         verify.Show()
         verify.btnVerify.PerformClick()
 
-        Dim said As String = Nothing
-        Answering(Sub() verify.btnClose.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Cancel verify first", said)
-        Answering(Sub() verify.btnCancel.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("verify cancelled", said)
+        Assert.Equal("Cancel verify first", Said(Sub() verify.btnClose.PerformClick()))
+        Assert.Equal("verify cancelled", Said(Sub() verify.btnCancel.PerformClick()))
         Assert.Equal("", verify.lblPasses.Text & verify.lblFails.Text)
         Answering(Sub() verify.btnClose.PerformClick())
         Assert.True(verify.IsDisposed)

@@ -17,10 +17,6 @@ Public Class FilePickerTests
         Directory.Delete(tree, True)
     End Sub
 
-    Private Function Listed() As String()
-        Return picker.filvwr.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text).ToArray()
-    End Function
-
     Private Sub SelectListed(ByVal ParamArray names As String())
         For Each item As ListViewItem In picker.filvwr.Items
             item.Selected = names.Contains(item.Text)
@@ -31,22 +27,22 @@ Public Class FilePickerTests
     Sub OpensOnTheDriveRootWithItsFilesListed()
         Assert.Contains("C:", picker.cboDrive.Items.Cast(Of String)())
         Assert.Equal("/", picker.folvwr.CurrentFolder)
-        Assert.Equal(Directory.GetFileSystemEntries("/").Select(Function(entry) Path.GetFileName(entry)).OrderBy(Function(name) name), Listed().OrderBy(Function(name) name))
+        Assert.Equal(Directory.GetFileSystemEntries("/").Select(Function(entry) Path.GetFileName(entry)).OrderBy(Function(name) name), Texts(picker.filvwr).OrderBy(Function(name) name))
     End Sub
 
     <Fact>
     Sub SelectingAFolderListsIt()
         picker.folvwr.RootPath = tree
-        Assert.Equal({"a.wav", "b.txt", "music"}, Listed())
+        Assert.Equal({"a.wav", "b.txt", "music"}, Texts(picker.filvwr))
         Dim music As TreeNode = picker.folvwr.Nodes(0).Nodes(0)
         picker.folvwr.SelectedNode = music
-        Assert.Equal({"c.wav", "sub"}, Listed())
+        Assert.Equal({"c.wav", "sub"}, Texts(picker.filvwr))
 
         Directory.Delete(Path.Combine(tree, "music", "sub"), True)
         picker.folvwr.SelectedNode = music.Nodes(0)
         Assert.Contains("sub", picker.StatusBar1.Text)
         Assert.Equal(music.Tag, picker.filvwr.Path)
-        Assert.Equal({"c.wav"}, Listed())
+        Assert.Equal({"c.wav"}, Texts(picker.filvwr))
     End Sub
 
     <Fact>
@@ -54,13 +50,13 @@ Public Class FilePickerTests
         picker.folvwr.RootPath = tree
         picker.txtFilter.Text = "*.wav"
         Raise(picker.txtFilter, "OnValidated", EventArgs.Empty)
-        Assert.Equal({"a.wav", "music"}, Listed())
+        Assert.Equal({"a.wav", "music"}, Texts(picker.filvwr))
 
         picker.txtFilter.Text = "/x"
         Raise(picker.txtFilter, "OnValidated", EventArgs.Empty)
         Assert.NotEqual("", picker.StatusBar1.Text)
         Assert.Equal("*.wav", picker.filvwr.Pattern)
-        Assert.Equal({"a.wav", "music"}, Listed())
+        Assert.Equal({"a.wav", "music"}, Texts(picker.filvwr))
     End Sub
 
     <Fact>
@@ -88,7 +84,7 @@ Public Class FilePickerTests
         SelectListed("c.wav", "sub")
         Raise(picker.filvwr, "OnDoubleClick", EventArgs.Empty)
         Dim music As String = Path.Combine(tree, "music") & "\"
-        Assert.Equal({music & "c.wav", music & "c.wav", "FOLDER:" & music & "sub"}, picker.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+        Assert.Equal({music & "c.wav", music & "c.wav", "FOLDER:" & music & "sub"}, Texts(picker.ListView1))
     End Sub
 
     <Fact>
@@ -100,7 +96,7 @@ Public Class FilePickerTests
         picker.folvwr.SelectedNode = picker.folvwr.Nodes(0).Nodes(0)
         picker.btnUpADir.PerformClick()
         Assert.Equal(tree, picker.folvwr.CurrentFolder)
-        Assert.Equal({"a.wav", "b.txt", "music"}, Listed())
+        Assert.Equal({"a.wav", "b.txt", "music"}, Texts(picker.filvwr))
     End Sub
 
     <Fact>
@@ -108,7 +104,7 @@ Public Class FilePickerTests
         picker.folvwr.RootPath = tree
         SelectListed("a.wav", "music")
         picker.btnAdd.PerformClick()
-        Assert.Equal({tree & "\a.wav", "FOLDER:" & tree & "\music"}, picker.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+        Assert.Equal({tree & "\a.wav", "FOLDER:" & tree & "\music"}, Texts(picker.ListView1))
 
         picker.ListView1.Items(0).Selected = True
         picker.btnRemove.PerformClick()
@@ -128,7 +124,7 @@ Public Class FilePickerTests
                                       New String() {"b.txt", "music", "a.wav"}, New String() {"music", "a.wav", "b.txt"}}
         For column As Integer = 3 To 0 Step -1
             Raise(picker.filvwr, "OnColumnClick", New ColumnClickEventArgs(column))
-            Assert.Equal(expected(column), Listed())
+            Assert.Equal(expected(column), Texts(picker.filvwr))
         Next
     End Sub
 

@@ -16,10 +16,6 @@ Public Class FrmMainTests
         Directory.Delete(tree, True)
     End Sub
 
-    Private Function Listed() As String()
-        Return main.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text).ToArray()
-    End Function
-
     ''' <summary>
     ''' What Windows Explorer was asked to open by the action, through a recording explorer.exe put
     ''' first on PATH.
@@ -46,32 +42,31 @@ Public Class FrmMainTests
 
     <Fact>
     Sub AddAppendsWhatThePickerSelected()
-        Answering(Sub() main.cmdAdd.PerformClick(), Sub(window)
-                                                        CType(window, FilePicker).ListView1.Items.Add(tree & "\a.wav")
-                                                        CType(window, FilePicker).ListView1.Items.Add("FOLDER:" & tree & "\music")
-                                                        Reply(window, "OK")
-                                                    End Sub)
-        Answering(Sub() main.cmdAdd.PerformClick(), Sub(window)
-                                                        CType(window, FilePicker).ListView1.Items.Add(tree & "\b.txt")
-                                                        Reply(window, "Cancel")
-                                                    End Sub)
-        Assert.Equal({tree & "\a.wav", "FOLDER:" & tree & "\music"}, Listed())
+        For Each answer As String In {"OK", "Cancel"}
+            Answering(Sub() main.cmdAdd.PerformClick(),
+                      Sub(window)
+                          CType(window, FilePicker).ListView1.Items.Add(tree & "\" & answer)
+                          Reply(window, answer)
+                      End Sub)
+        Next
+        Assert.Equal({tree & "\OK"}, Texts(main.ListView1))
     End Sub
 
     <Fact>
     Sub BrowseFilesAppendsTheChosenFiles()
         main.OpenFileDialog1.InitialDirectory = tree
-        Answering(Sub() main.AddFilesToolStripMenuItem.PerformClick(), Sub(window)
-                                                                           Find(Of ComboBox)(window, Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = """a.wav"" ""b.txt"""
-                                                                           Reply(window, "Open")
-                                                                       End Sub)
-        Assert.Equal({Path.Combine(tree, "a.wav"), Path.Combine(tree, "b.txt")}, Listed())
+        Answering(Sub() main.AddFilesToolStripMenuItem.PerformClick(),
+                  Sub(window)
+                      Find(Of ComboBox)(window, Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = """a.wav"" ""b.txt"""
+                      Reply(window, "Open")
+                  End Sub)
+        Assert.Equal({Path.Combine(tree, "a.wav"), Path.Combine(tree, "b.txt")}, Texts(main.ListView1))
     End Sub
 
     <Fact>
     Sub BrowseFolderAppendsTheChosenFolder()
         Answering(Sub() main.BrowseFolderToAddToolStripMenuItem.PerformClick(), Sub(window) ChooseFolder(window, tree))
-        Assert.Equal({"FOLDER:" & tree}, Listed())
+        Assert.Equal({"FOLDER:" & tree}, Texts(main.ListView1))
     End Sub
 
     <Fact>
@@ -81,7 +76,7 @@ Public Class FrmMainTests
         Raise(main.ListView1, "OnDragEnter", drag)
         Assert.Equal(DragDropEffects.Copy, drag.Effect)
         Raise(main.ListView1, "OnDragDrop", drag)
-        Assert.Equal({Path.Combine(tree, "a.wav"), "FOLDER:" & Path.Combine(tree, "music")}, Listed())
+        Assert.Equal({Path.Combine(tree, "a.wav"), "FOLDER:" & Path.Combine(tree, "music")}, Texts(main.ListView1))
     End Sub
 
     <Fact>
@@ -90,7 +85,7 @@ Public Class FrmMainTests
         main.ListView1.Items(0).Selected = True
         main.ListView1.Items(2).Selected = True
         main.cmdRemove.PerformClick()
-        Assert.Equal({"b"}, Listed())
+        Assert.Equal({"b"}, Texts(main.ListView1))
     End Sub
 
     <Fact>
@@ -98,7 +93,7 @@ Public Class FrmMainTests
         main.ListView1.Items.Add("a")
         main.pgbCD.Value = 50
         main.NewToolStripMenuItem.PerformClick()
-        Assert.Empty(Listed())
+        Assert.Empty(Texts(main.ListView1))
         Assert.Equal(0, main.pgbCD.Value)
     End Sub
 
@@ -110,9 +105,7 @@ Public Class FrmMainTests
 
     <Fact>
     Sub OpenFileLocationShowsTheSelectedEntryInExplorer()
-        Dim said As String = Nothing
-        Answering(Sub() main.cmdOpen.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Select an entry of the list first", said)
+        Assert.Equal("Select an entry of the list first", Said(Sub() main.cmdOpen.PerformClick()))
 
         main.ListView1.Items.Add("FOLDER:" & tree & "\music").Selected = True
         Assert.Equal("/select," & tree & "\music", Explored(Sub() main.cmdOpen.PerformClick()))
@@ -131,9 +124,7 @@ Public Class FrmMainTests
 
     <Fact>
     Sub OpenInExplorerShowsTheAudioDirectoryOnceChosen()
-        Dim said As String = Nothing
-        Answering(Sub() main.OpenInWindowsExplorerToolStripMenuItem.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Choose the audio directory in Edit > Settings first", said)
+        Assert.Equal("Choose the audio directory in Edit > Settings first", Said(Sub() main.OpenInWindowsExplorerToolStripMenuItem.PerformClick()))
 
         main.FolderBrowserDialog2.SelectedPath = tree
         Assert.Equal(tree, Explored(Sub() main.OpenInWindowsExplorerToolStripMenuItem.PerformClick()))
@@ -141,9 +132,7 @@ Public Class FrmMainTests
 
     <Fact>
     Sub CleanAudioDirectoryDeletesItsFilesWhenConfirmed()
-        Dim said As String = Nothing
-        Answering(Sub() main.CleanAudioDirectoryToolStripMenuItem.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Choose the audio directory in Edit > Settings first", said)
+        Assert.Equal("Choose the audio directory in Edit > Settings first", Said(Sub() main.CleanAudioDirectoryToolStripMenuItem.PerformClick()))
 
         main.FolderBrowserDialog2.SelectedPath = tree
         Answering(Sub() main.CleanAudioDirectoryToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "No"))
@@ -154,8 +143,6 @@ Public Class FrmMainTests
 
     <Fact>
     Sub AboutGivesTheProgramsNameAndVersion()
-        Dim said As String = Nothing
-        Answering(Sub() main.AboutToolStripMenuItem.PerformClick(), Sub(box) said = Reply(box, "OK"))
-        Assert.Equal("Dalrevex WaveBurner " & Application.ProductVersion, said)
+        Assert.Equal("Dalrevex WaveBurner " & Application.ProductVersion, Said(Sub() main.AboutToolStripMenuItem.PerformClick()))
     End Sub
 End Class

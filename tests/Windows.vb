@@ -46,6 +46,19 @@ Module Windows
     End Function
 
     ''' <summary>
+    ''' What the message box that the action shows says, after the other answers; it is answered OK.
+    ''' </summary>
+    Function Said(ByVal action As Action, ByVal ParamArray before As Action(Of Form)()) As String
+        Dim text As String = Nothing
+        Answering(action, before.Concat({Sub(box As Form) text = Reply(box, "OK")}).ToArray())
+        Return text
+    End Function
+
+    Function Texts(ByVal list As ListView) As String()
+        Return list.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text).ToArray()
+    End Function
+
+    ''' <summary>
     ''' Chooses a folder in a folder browser's window and clicks OK.
     ''' </summary>
     Sub ChooseFolder(ByVal window As Form, ByVal folder As String)
