@@ -11,14 +11,15 @@ Namespace VbPowerPack
 
         ''' <summary>
         ''' Setting it shows that folder as the tree's root and selects it; it throws when the folder
-        ''' doesn't exist or can't be read. Where the system has no drive letters, "c:\" is "/".
+        ''' doesn't exist or can't be read. Where the system has no drive letters, "c:\" is the root,
+        ''' written "/." so that FilePicker's joins ("\" and a name) give paths that Mono reads.
         ''' </summary>
         Public Property RootPath() As String
             Get
                 Return root
             End Get
             Set(ByVal value As String)
-                If Path.DirectorySeparatorChar = "/"c AndAlso value.ToUpper().StartsWith("C:\") Then value = "/" & value.Substring(3)
+                If Path.DirectorySeparatorChar = "/"c AndAlso value.ToUpper().StartsWith("C:\") Then value = ("/." & value.Substring(2)).TrimEnd("\"c)
                 Dim node As New TreeNode(value)
                 node.Tag = value
                 For Each folder As String In Directory.GetDirectories(value)

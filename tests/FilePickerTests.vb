@@ -24,10 +24,13 @@ Public Class FilePickerTests
     End Sub
 
     <Fact>
-    Sub OpensOnTheDriveRootWithItsFilesListed()
+    Sub OpensOnTheDriveRootWithItsFilesListedAndEnterable()
         Assert.Contains("C:", picker.cboDrive.Items.Cast(Of String)())
-        Assert.Equal("/", picker.folvwr.CurrentFolder)
+        Assert.Equal("/.", picker.folvwr.CurrentFolder)
         Assert.Equal(Directory.GetFileSystemEntries("/").Select(Function(entry) Path.GetFileName(entry)).OrderBy(Function(name) name), Texts(picker.filvwr).OrderBy(Function(name) name))
+        SelectListed("tmp")
+        Raise(picker.filvwr, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("tmp", Path.GetFileName(picker.folvwr.CurrentFolder))
     End Sub
 
     <Fact>
@@ -69,7 +72,7 @@ Public Class FilePickerTests
 
         picker.cboDrive.SelectedItem = "C:"
         Assert.Equal("", picker.StatusBar1.Text)
-        Assert.Equal("/", picker.folvwr.RootPath)
+        Assert.Equal("/.", picker.folvwr.RootPath)
     End Sub
 
     <Fact>
