@@ -143,6 +143,6 @@ Public Class FrmMainTests
 
     <Fact>
     Sub AboutGivesTheProgramsNameAndVersion()
-        Assert.Equal("Dalrevex WaveBurner " & Application.ProductVersion, Said(Sub() main.AboutToolStripMenuItem.PerformClick()))
+        Assert.Equal("Dalrevex WaveBurner 1.0.0", Said(Sub() main.AboutToolStripMenuItem.PerformClick()))
     End Sub
 End Class

@@ -70,9 +70,10 @@ Module Windows
     Function Find(Of T As Control)(ByVal parent As Control, ByVal wanted As Func(Of T, Boolean)) As T
         For Each child As Control In parent.Controls
             If TypeOf child Is T AndAlso wanted(child) Then Return child
-            Find = Find(child, wanted)
-            If Find IsNot Nothing Then Exit Function
+            Dim inside As T = Find(child, wanted)
+            If inside IsNot Nothing Then Return inside
         Next
+        Return Nothing
     End Function
 
     ''' <summary>
