@@ -80,8 +80,10 @@ Partial Class FrmMain
     End Sub
 
     Private Sub discMaster_Progress(ByVal filesDone As Integer, ByVal filesTotal As Integer) Handles discMaster.Progress
-        pgbCD.Maximum = filesTotal
-        pgbCD.Value = filesDone
+        Invoke(New MethodInvoker(Sub()
+                                     pgbCD.Maximum = filesTotal
+                                     pgbCD.Value = filesDone
+                                 End Sub))
     End Sub
 
     Private Sub erasedccToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles erasedccToolStripMenuItem.Click
