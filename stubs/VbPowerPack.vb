@@ -22,9 +22,7 @@ Namespace VbPowerPack
                 If Path.DirectorySeparatorChar = "/"c AndAlso value.ToUpper().StartsWith("C:\") Then value = ("/." & value.Substring(2)).TrimEnd("\"c)
                 Dim node As New TreeNode(value)
                 node.Tag = value
-                For Each folder As String In Directory.GetDirectories(value)
-                    node.Nodes.Add(FolderNode(folder))
-                Next
+                AddSubfolders(node)
                 root = value
                 Nodes.Clear()
                 Nodes.Add(node)
@@ -50,18 +48,20 @@ Namespace VbPowerPack
             MyBase.OnBeforeExpand(e)
         End Sub
 
-        Private Shared Function FolderNode(ByVal folder As String) As TreeNode
-            FolderNode = New TreeNode(Path.GetFileName(folder))
-            FolderNode.Tag = folder
-        End Function
+        ' Adds a node for each subfolder of the node's folder; throws when it can't be read.
+        Private Shared Sub AddSubfolders(ByVal node As TreeNode)
+            For Each folder As String In Directory.GetDirectories(node.Tag)
+                Dim child As New TreeNode(Path.GetFileName(folder))
+                child.Tag = folder
+                node.Nodes.Add(child)
+            Next
+        End Sub
 
         ' Adds the subfolders of a node that has none yet; a folder that can't be read stays empty.
         Private Shared Sub Fill(ByVal node As TreeNode)
             If node.Nodes.Count > 0 Then Exit Sub
             Try
-                For Each folder As String In Directory.GetDirectories(node.Tag)
-                    node.Nodes.Add(FolderNode(folder))
-                Next
+                AddSubfolders(node)
             Catch ex As Exception
             End Try
         End Sub
