@@ -62,15 +62,18 @@ Public Class frmVerify
 
         Dim crc As New CRC32()
         Dim db As Integer = 0, hashAsString As String
-        Dim crcFile As FileStream
+        Dim crcFile As FileStream = Nothing
         Dim fails As Integer, i As Integer
         Dim originalCRC As String, originalPath As String
         Dim passes As Integer
-        ' Maximum is the last index, so the bar is full when the last file is checked.
-        ProgressBar1.Maximum = originalFileTable.GetUpperBound(1)
+        ' Maximum is the last index, so the bar is full when the last file is checked; an empty
+        ' table leaves it at 0. The controls are set on the window's own thread.
+        Invoke(New MethodInvoker(Sub() ProgressBar1.Maximum = Math.Max(originalFileTable.GetUpperBound(1), 0)))
         For i = 0 To originalFileTable.GetUpperBound(1)
-            ProgressBar1.Value = i
-            ProgressBar1.Update()
+            Invoke(New MethodInvoker(Sub()
+                                         ProgressBar1.Value = i
+                                         ProgressBar1.Update()
+                                     End Sub))
             originalPath = originalFileTable(1, i)
             originalCRC = originalFileTable(0, i)
             ' Files no longer present locally are skipped and counted as neither pass nor fail.
@@ -85,9 +88,13 @@ Public Class frmVerify
 
                     db = crc.GetCrc32(crcFile)
 
-                    crcFile.Close()
                 Catch ex As Exception
-                    TextBox1.Text &= path & " Could not open:" & vbCrLf & ex.Message & vbCrLf
+                    Invoke(New MethodInvoker(Sub() TextBox1.Text &= path & " Could not open:" & vbCrLf & ex.Message & vbCrLf))
+                    ' A file that could not be read fails, and shows no earlier file's CRC.
+                    db = 0
+                    originalCRC = Nothing
+                Finally
+                    If crcFile IsNot Nothing Then crcFile.Close()
                 End Try
 
                 'Format the CRC the same as in the original file list:
@@ -96,18 +103,20 @@ Public Class frmVerify
                 ' The comparison is case-sensitive, so this relies on the stored CRC also being
                 ' uppercase X8, e.g. 255 as "000000FF".
                 If hashAsString = originalCRC Then
-                    TextBox1.Text &= path & "   " & hashAsString & "   OK" & vbCrLf
+                    Invoke(New MethodInvoker(Sub() TextBox1.Text &= path & "   " & hashAsString & "   OK" & vbCrLf))
                     passes = passes + 1
                 Else
-                    TextBox1.Text &= path & "   " & hashAsString & "   FAIL!!!" & vbCrLf
+                    Invoke(New MethodInvoker(Sub() TextBox1.Text &= path & "   " & hashAsString & "   FAIL!!!" & vbCrLf))
                     fails = fails + 1
                 End If
             End If
-            lblPasses.Text = passes
-            lblFails.Text = fails
-            TextBox1.Update()
-            lblFails.Update()
-            lblPasses.Update()
+            Invoke(New MethodInvoker(Sub()
+                                         lblPasses.Text = passes
+                                         lblFails.Text = fails
+                                         TextBox1.Update()
+                                         lblFails.Update()
+                                         lblPasses.Update()
+                                     End Sub))
 
         Next
         isVerifying = False
@@ -118,13 +127,24 @@ Public Class frmVerify
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If isVerifying Then
             t.Abort()
+            Thread.Sleep(1000) 'then wait a while for it to die
+            ' An aborted thread cannot be restarted, so a fresh one is made for the next verify.
+            t = New Thread(New ThreadStart(AddressOf VerifyFilesAfterBurn)) 'then reinitialize the thread variable so you can test it again
+            isVerifying = False
+            MsgBox("verify cancelled") 'tell the user that the verify process has been aborted
         End If
-        Thread.Sleep(1000) 'then wait a while for it to die
-        ' An aborted thread cannot be restarted, so a fresh one is made for the next verify.
-        t = New Thread(New ThreadStart(AddressOf VerifyFilesAfterBurn)) 'then reinitialize the thread variable so you can test it again
-        isVerifying = False
-        MsgBox("verify cancelled") 'tell the user that the verify process has been aborted
 
+    End Sub
+
+    ' The verify sets the controls through this window, so a verify still running ends with it.
+    Private Sub frmVerify_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If isVerifying Then
+            t.Abort()
+            ' Its last updates wait on this window's messages, so they are let through meanwhile.
+            Do Until t.Join(20)
+                Application.DoEvents()
+            Loop
+        End If
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

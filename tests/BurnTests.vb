@@ -12,11 +12,14 @@ Public Class BurnTests
 
     Sub New()
         Environment.SetEnvironmentVariable("IMAPI_DISC_FOLDER", disc)
+        ' A control touched from another thread than its window's then throws, and ends the run.
+        Control.CheckForIllegalCrossThreadCalls = True
         main = New FrmMain()
         main.Show()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Control.CheckForIllegalCrossThreadCalls = False
         For Each window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             window.Dispose()
         Next
@@ -58,6 +61,18 @@ Public Class BurnTests
         verify.btnVerify.PerformClick()
         WaitFor(Function() verify.lblFails.Text = "1")
         Assert.Contains("FAIL!!!", verify.TextBox1.Lines.Single(Function(line) line.Contains("b.txt")))
+
+        ' A folder with no files burns an empty list, which verifies to nothing.
+        main.ListView1.Items.Clear()
+        main.ListView1.Items.Add("FOLDER:" & tree & "\music\sub")
+        File.Delete(Path.Combine(tree, "music", "sub", "d.wav"))
+        main.cmdBurn.PerformClick()
+        WaitFor(Function() Application.OpenForms.OfType(Of frmVerify)().Count = 2)
+        verify = Application.OpenForms.OfType(Of frmVerify)().Last()
+        verify.btnVerify.PerformClick()
+        WaitFor(Function() verify.ProgressBar1.Maximum = 0)
+        Answering(Sub() verify.btnClose.PerformClick())
+        Assert.True(verify.IsDisposed)
     End Sub
 
     <Fact>
