@@ -2,7 +2,7 @@ Imports Scripting
 Imports System.IO
 Public Class FilePicker
     Private filepath As String
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FilePicker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' fillDriveCombo replaces this with the chosen drive's root.
         folvwr.RootPath = "c:\"
         filvwr.MultiSelect = True
@@ -35,7 +35,7 @@ Public Class FilePicker
 
     Private Sub txtFilter_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFilter.Validated
         ' The old pattern is kept so a pattern the viewer rejects can be undone.
-        Dim pattern As String = filvwr.Pattern()
+        Dim pattern As String = filvwr.Pattern
         Try
             filvwr.Pattern = txtFilter.Text
             StatusBar1.Text = ""
@@ -164,7 +164,7 @@ Public Class FilePicker
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+    Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim i As Integer
         Dim sel As System.Windows.Forms.ListView.SelectedListViewItemCollection
         sel = filvwr.SelectedItems
@@ -210,7 +210,7 @@ Public Class FilePicker
     Private Sub filvwr_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles filvwr.ColumnClick
         ' Columns 0 to 3 map to name, type, modified date and size; any other column turns sorting
         ' off.
-        Select Case e.Column()
+        Select Case e.Column
             Case 0
                 Me.filvwr.SortBy = VbPowerPack.FileViewerSortBy.fvwFileName
             Case 1
