@@ -37,7 +37,7 @@ Partial Class FrmMain
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.CreateCDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CreateCDDirectlyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.erasedccToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.EraseCDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EditToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -126,7 +126,7 @@ Partial Class FrmMain
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.BrowseFolderToAddToolStripMenuItem, Me.AddFilesToolStripMenuItem, Me.ToolStripSeparator3, Me.CreateCDToolStripMenuItem, Me.CreateCDDirectlyToolStripMenuItem, Me.erasedccToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.BrowseFolderToAddToolStripMenuItem, Me.AddFilesToolStripMenuItem, Me.ToolStripSeparator3, Me.CreateCDToolStripMenuItem, Me.CreateCDDirectlyToolStripMenuItem, Me.EraseCDToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitToolStripMenuItem})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(35, 20)
         Me.FileToolStripMenuItem.Text = "File"
@@ -166,11 +166,11 @@ Partial Class FrmMain
         Me.CreateCDDirectlyToolStripMenuItem.Size = New System.Drawing.Size(218, 22)
         Me.CreateCDDirectlyToolStripMenuItem.Text = "Create CD Directly"
         '
-        'erasedccToolStripMenuItem
+        'EraseCDToolStripMenuItem
         '
-        Me.erasedccToolStripMenuItem.Name = "erasedccToolStripMenuItem"
-        Me.erasedccToolStripMenuItem.Size = New System.Drawing.Size(218, 22)
-        Me.erasedccToolStripMenuItem.Text = "Erase Rewriteable CD/DVD"
+        Me.EraseCDToolStripMenuItem.Name = "EraseCDToolStripMenuItem"
+        Me.EraseCDToolStripMenuItem.Size = New System.Drawing.Size(218, 22)
+        Me.EraseCDToolStripMenuItem.Text = "Erase Rewriteable CD/DVD"
         '
         'ToolStripSeparator1
         '
@@ -316,7 +316,7 @@ Partial Class FrmMain
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents CreateCDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents erasedccToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EraseCDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreateCDDirectlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenInWindowsExplorerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BrowseFolderToAddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -86,7 +86,7 @@ Partial Class FrmMain
                                  End Sub))
     End Sub
 
-    Private Sub erasedccToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles erasedccToolStripMenuItem.Click
+    Private Sub EraseCDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EraseCDToolStripMenuItem.Click
         Dim answer As MsgBoxResult = MsgBox("Full erase? No makes a quick one.", MsgBoxStyle.YesNoCancel)
         If answer <> MsgBoxResult.Cancel Then eraseCD.BeginInvoke(answer = MsgBoxResult.Yes, AddressOf EraseComplete, Nothing)
     End Sub

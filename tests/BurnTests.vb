@@ -92,10 +92,10 @@ Public Class BurnTests
     Sub EraseEmptiesTheDiscUnlessCancelled()
         Directory.CreateDirectory(Path.Combine(disc, "music"))
         File.WriteAllText(Path.Combine(disc, "music", "a.wav"), "a")
-        Answering(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Cancel"))
+        Answering(Sub() main.EraseCDToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Cancel"))
         Assert.True(File.Exists(Path.Combine(disc, "music", "a.wav")))
 
-        Assert.Equal("The disc is erased", Said(Sub() main.erasedccToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Yes")))
+        Assert.Equal("The disc is erased", Said(Sub() main.EraseCDToolStripMenuItem.PerformClick(), Sub(box) Reply(box, "Yes")))
         Assert.Empty(Directory.GetFileSystemEntries(disc))
     End Sub
 
