@@ -61,7 +61,7 @@ Public Class frmVerify
 
 
         Dim crc As New CRC32()
-        Dim db As Integer = 0, hashAsString As String
+        Dim discCRC As Integer = 0, hashAsString As String
         Dim crcFile As FileStream = Nothing
         Dim fails As Integer, i As Integer
         Dim originalCRC As String, originalPath As String
@@ -80,25 +80,25 @@ Public Class frmVerify
             If File.Exists(originalPath) Then
                 ' Drops the 3-character drive root so the disc drive letter can go in front, e.g.
                 ' "C:\music\a.wav" becomes "music\a.wav".
-                Dim path As Object = Strings.Right(originalPath, originalPath.Length - 3)
+                Dim path As String = Strings.Right(originalPath, originalPath.Length - 3)
 
                 Try
                     path = discMaster.DiscRecorders.ActiveDiscRecorder.DriveLetter & path
                     crcFile = New FileStream(path, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read, 8192)
 
-                    db = crc.GetCrc32(crcFile)
+                    discCRC = crc.GetCrc32(crcFile)
 
                 Catch ex As Exception
                     Invoke(New MethodInvoker(Sub() TextBox1.Text &= path & " Could not open:" & vbCrLf & ex.Message & vbCrLf))
                     ' A file that could not be read fails, and shows no earlier file's CRC.
-                    db = 0
+                    discCRC = 0
                     originalCRC = Nothing
                 Finally
                     If crcFile IsNot Nothing Then crcFile.Close()
                 End Try
 
                 'Format the CRC the same as in the original file list:
-                hashAsString = String.Format("{0:X8}", db)
+                hashAsString = String.Format("{0:X8}", discCRC)
 
                 ' The comparison is case-sensitive, so this relies on the stored CRC also being
                 ' uppercase X8, e.g. 255 as "000000FF".
